@@ -266,33 +266,33 @@ Namespace ASP
             messageLabel = __BuildControluxMessageInfo()
             parser.AddParsedSubObject(messageLabel)
             ' Each static block is an offset and length into the shared string resource. The pairs
-            ' run back to back (0+506=506, 506+274=780) and must stay in step with the markup
+            ' run back to back (0+1373=1373, 1373+339=1712) and must stay in step with the markup
             ' between the controls.
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 506, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 1373, True))
             loginNameBox = __BuildControluxLoginName()
             parser.AddParsedSubObject(loginNameBox)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
             loginNameValidator = __BuildControluxvReqLoginName()
             parser.AddParsedSubObject(loginNameValidator)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(506, 274, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1373, 339, True))
             passwordBox = __BuildControluxPassword()
             parser.AddParsedSubObject(passwordBox)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
             passwordValidator = __BuildControluxvReqPassword()
             parser.AddParsedSubObject(passwordValidator)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(780, 282, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1712, 352, True))
             confirmBox = __BuildControluxConfirmPassword()
             parser.AddParsedSubObject(confirmBox)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
             confirmValidator = __BuildControluxvReqConfirmPassword()
             parser.AddParsedSubObject(confirmValidator)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1062, 290, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2064, 356, True))
             tranPassBox = __BuildControluxTranPass()
             parser.AddParsedSubObject(tranPassBox)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
             tranPassValidator = __BuildControluxruxTranPass()
             parser.AddParsedSubObject(tranPassValidator)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1352, 298, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2420, 364, True))
             tranConfBox = __BuildControluxTranConfPass()
             parser.AddParsedSubObject(tranConfBox)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
@@ -306,7 +306,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                            "))
             cancelButton = __BuildControluxCancel()
             parser.AddParsedSubObject(cancelButton)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1650, 398, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(2784, 205, True))
         End Sub
 
         <DebuggerNonUserCode()>

@@ -16,7 +16,7 @@ Public Class CorporateLoginUsersPageTests
     End Sub
 
     ' Posts the form back with the given fields and button, as the page last sent it.
-    Private Function Post(ByVal button As String, ParamArray fields As String()) As String
+    Private Sub Post(ByVal button As String, ParamArray fields As String())
         Dim form As New Dictionary(Of String, String)
         For Each name As String In {"__VIEWSTATE", "__EVENTVALIDATION"}
             form(name) = Regex.Match(page, "id=""" & name & """ value=""([^""]*)""").Groups(1).Value
@@ -27,8 +27,7 @@ Public Class CorporateLoginUsersPageTests
         Next
         form("ctl00$CPH_HelpDesk$" & button) = button
         page = client.PostAsync(Site & "CorporateLoginUsers.aspx", New FormUrlEncodedContent(form)).Result.Content.ReadAsStringAsync().Result
-        Return page
-    End Function
+    End Sub
 
     Private Shared Function Alert(ByVal message As String) As String
         Return "alert(" & Web.HttpUtility.JavaScriptStringEncode(message, True) & ");"

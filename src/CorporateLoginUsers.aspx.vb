@@ -17,6 +17,7 @@ Partial Public Class CorporateLoginUsers
             conn.Open()
             Dim trns As System.Data.Common.DbTransaction = conn.BeginTransaction()
             Try
+                If Not IsValid Then Exit Sub
                 ' Validate sets errorstr whenever it returns False, so errorstr is only read on
                 ' that path.
                 flag = Validate(uxPassword.Text, uxConfirmPassword.Text, uxTranPass.Text, uxTranConfPass.Text, errorstr)
@@ -78,7 +79,7 @@ Partial Public Class CorporateLoginUsers
     End Sub
 
     Private Sub clear()
-        PageHelper.ResetControls(0, uxLoginName, uxPassword, uxConfirmPassword)
+        PageHelper.ResetControls(0, uxLoginName, uxPassword, uxConfirmPassword, uxTranPass, uxTranConfPass)
     End Sub
 
     ''' <summary>

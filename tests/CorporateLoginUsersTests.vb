@@ -86,6 +86,14 @@ Public Class CorporateLoginUsersPageTests
     End Sub
 
     <Fact>
+    Public Sub SubmitOfAnEmptyLoginNameMarksTheFieldAndSavesNothing()
+        Open()
+        Post("uxSubmit", "", "Secret1", "Secret1", "Trans1", "Trans1")
+        Assert.Contains("uxvReqLoginName"" style=""color:Red;"">*</span>", page)
+        Assert.DoesNotContain("alert(", page)
+    End Sub
+
+    <Fact>
     Public Sub SubmitOfATakenLoginNameAlertsTheDatabaseError()
         Dim loginName As String = "corp" & Guid.NewGuid().ToString("N")
         Open()

@@ -1,4 +1,3 @@
-Imports Pelravia.Bank
 Imports Pelravia.WebLibrary
 Imports Pelravia.UserControls
 
@@ -8,8 +7,6 @@ Partial Public Class CorporateLoginUsers
 
     Protected Sub uxSubmit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles uxSubmit.Click
         Dim errorstr As String
-        Dim options As New AdDataAccessOptions
-        Dim input As New Dictionary(Of String, Object)
         Dim db As Pelravia.Practices.EnterpriseLibrary.Data.Database = New Pelravia.Practices.EnterpriseLibrary.Data.Database("BankHoConnectionString")
         Dim flag As Boolean = False
 

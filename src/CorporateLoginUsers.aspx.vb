@@ -54,7 +54,7 @@ Partial Public Class CorporateLoginUsers
                 ebuffer1 = Nothing
 
                 Dim Clientproxy As New MelleLio.WsHelpDesk.Proxy.AuthenticationClient
-                Clientproxy.SaveCorporateLoginUsers(uxLoginName.Text.ToString, convebuffer, CStr(SessionHelper.User.UserId), convebufferTran)
+                Clientproxy.SaveCorporateLoginUsers(uxLoginName.Text, convebuffer, CStr(SessionHelper.User.UserId), convebufferTran)
                 trns.Commit()
                 MessageBox.Show("Corporate Users created successfully.")
                 clear()
